@@ -4,18 +4,33 @@
 Public Class MyDataGrid
     Inherits DataGrid
 
+    Public Sub New()
+        AddHandler VertScrollBar.VisibleChanged, AddressOf VertScrollBar_VisibleChanged
+    End Sub
+
     ''' <summary>
     ''' Mono's DataGrid keeps its row array empty when the first row is added to a list that was
-    ''' already bound, and then throws in Select; it also keeps the old scroll offset when the list
-    ''' is refilled with fewer rows, which leaves them out of sight. Binding the list anew makes the
-    ''' grid take all the rows from the top before the row is selected and scrolled to.
+    ''' already bound, and then throws in Select. Binding the list anew makes the grid take the rows.
     ''' </summary>
     Public Shadows Sub [Select](ByVal row As Integer)
+        BindAnew()
+        MyBase.Select(row)
+        ScrollToRow(row)
+    End Sub
+
+    ''' <summary>
+    ''' Mono keeps the old scroll offset when rows are removed until they all fit, which leaves the
+    ''' first rows out of sight with no scroll bar to bring them back. Binding the list anew shows
+    ''' them from the top.
+    ''' </summary>
+    Private Sub VertScrollBar_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If Not VertScrollBar.Visible Then BindAnew()
+    End Sub
+
+    Private Sub BindAnew()
         Dim source As Object = DataSource
         DataSource = Nothing
         DataSource = source
-        MyBase.Select(row)
-        ScrollToRow(row)
     End Sub
 
     ''' <summary>

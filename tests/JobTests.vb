@@ -78,18 +78,24 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Split_KeepsEveryRowReachable_AlsoAfterAShorterTimingFile()
+    Public Sub Split_KeepsEveryRowReachable_AlsoAfterAShorterTimingFileOrDeletes()
         Dim grid As MyDataGrid = form.DataGrid1
         For i = 1 To 40
             Split(i)
         Next
-        Dim lastRow As Drawing.Rectangle = grid.GetCellBounds(39, 0)
-        Assert.InRange(lastRow.Bottom, 0, grid.ClientSize.Height)
+        Assert.InRange(grid.GetCellBounds(39, 0).Bottom, 0, grid.ClientSize.Height)
 
         OpenTimingFile("1000", "2000", "3000")
-        Dim firstRow As Drawing.Rectangle = grid.GetCellBounds(0, 0)
-        Assert.InRange(firstRow.Top, 0, grid.ClientSize.Height)
+        Assert.InRange(grid.GetCellBounds(0, 0).Top, 0, grid.ClientSize.Height)
         Assert.InRange(grid.GetCellBounds(2, 0).Bottom, 0, grid.ClientSize.Height)
+
+        For i = 4 To 40
+            Split(i)
+        Next
+        For i = 1 To 15
+            form.DeleteLastEntryToolStripMenuItem.PerformClick()
+        Next
+        Assert.InRange(grid.GetCellBounds(0, 0).Top, 0, grid.ClientSize.Height)
     End Sub
 
     <Fact>
