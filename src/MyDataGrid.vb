@@ -15,7 +15,6 @@ Public Class MyDataGrid
     Public Shadows Sub [Select](ByVal row As Integer)
         BindAnew()
         MyBase.Select(row)
-        ScrollToRow(row)
     End Sub
 
     ''' <summary>
