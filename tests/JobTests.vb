@@ -162,6 +162,12 @@ Public Class JobTests
 
         Assert.Equal("Lord", form.RichTextBox1.SelectedText)
         Assert.False(form.RichTextBox1.HideSelection)
+
+        AnswerDialogs("Moon")
+        form.FindToolStripMenuItem.PerformClick()
+        Pump(Function() DialogsShown > 2)
+        Pump(Function() False, 0.5)
+        Assert.Equal("Lord", form.RichTextBox1.SelectedText)
     End Sub
 
     <Fact>
@@ -203,9 +209,19 @@ Public Class JobTests
         Split(1)
         Split(2)
         MouseOnRow("OnMouseUp", 0)
-        form.timeBox.Text = "65123"
-        Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+        For Each time As String In {"65123", ""}
+            form.timeBox.Text = time
+            Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+        Next
+        Assert.Equal({"000 65123 01:05", "001 2000 00:02"}, Rows())
 
+        Split(3)
+        form.timeBox.Text = "4000"
+        Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+        Assert.Equal({"000 65123 01:05", "001 2000 00:02", "002 4000 00:04"}, Rows())
+
+        form.DeleteLastEntryToolStripMenuItem.PerformClick()
+        Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
         Assert.Equal({"000 65123 01:05", "001 2000 00:02"}, Rows())
     End Sub
 
