@@ -79,6 +79,11 @@ Public MustInherit Class FormDriver
         form.Button1.PerformClick()
     End Sub
 
+    Protected Sub EnterTime(ByVal time As String)
+        form.timeBox.Text = time
+        Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+    End Sub
+
     ''' <summary>The grid's rows as "verse milliseconds time".</summary>
     Protected Function Rows() As List(Of String)
         Dim view As Data.DataView = CType(form.DataGrid1.DataSource, Data.DataView)

@@ -209,19 +209,16 @@ Public Class JobTests
         Split(1)
         Split(2)
         MouseOnRow("OnMouseUp", 0)
-        For Each time As String In {"65123", ""}
-            form.timeBox.Text = time
-            Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
-        Next
+        EnterTime("65123")
+        EnterTime("")
         Assert.Equal({"000 65123 01:05", "001 2000 00:02"}, Rows())
 
         Split(3)
-        form.timeBox.Text = "4000"
-        Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+        EnterTime("4000")
         Assert.Equal({"000 65123 01:05", "001 2000 00:02", "002 4000 00:04"}, Rows())
 
         form.DeleteLastEntryToolStripMenuItem.PerformClick()
-        Raise(form.timeBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+        EnterTime("4000")
         Assert.Equal({"000 65123 01:05", "001 2000 00:02"}, Rows())
     End Sub
 
