@@ -102,11 +102,11 @@ Public Class JobTests
     Public Sub Save_AsksOnceThenRewritesTheSamePath()
         Split(1)
         AnswerDialogs(FilePath("out.txt"))
-        form.CloseToolStripMenuItem.PerformClick()
+        form.SaveToolStripMenuItem.PerformClick()
         Assert.Equal({"1000"}, File.ReadAllLines(FilePath("out.txt")))
 
         Split(2.5)
-        form.CloseToolStripMenuItem.PerformClick()
+        form.SaveToolStripMenuItem.PerformClick()
         Assert.Equal(1, DialogsShown)
         Assert.Equal({"1000", "2500"}, File.ReadAllLines(FilePath("out.txt")))
     End Sub
@@ -115,7 +115,7 @@ Public Class JobTests
     Public Sub Save_OfAnEmptyGridLeavesTheFileAsItWas()
         File.WriteAllText(FilePath("out.txt"), "kept")
         AnswerDialogs(FilePath("out.txt"), "")
-        form.CloseToolStripMenuItem.PerformClick()
+        form.SaveToolStripMenuItem.PerformClick()
 
         Assert.Equal(2, DialogsShown)
         Assert.Equal("kept", File.ReadAllText(FilePath("out.txt")))
